@@ -31,8 +31,8 @@ Public Class AddtoCollection
                         node.Name = ListViewEx1.Items.Item(I).SubItems.Item(1).Text
                         node.ImageKey = "Comp"
                         CType(Me.Owner, FrmComputer).lvSCCM.Items.Add(node)
-                        args.Remove("Collection")
                     End If
+                    args.Remove("Collection")
                 End If
             Next
             m_PowerShellc.ClosePS()

@@ -105,7 +105,7 @@ Public Class frmmain
         End Try
 
 
-        Dim strName As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/License", "NAME", "NULL")
+        Dim strName As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/License", "Name", "NULL")
         Dim strSerial As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/License", "Serial", "NULL")
         Dim strKey As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/License", "Key", "NULL")
         Dim Result = clsLicense.Check_License(Environment.UserDomainName, strSerial, strKey)
@@ -220,11 +220,11 @@ Public Class frmmain
         settings.ShowDialog(Me.Owner)
     End Sub
     Public Function ReadEncypt(ByVal strCode As String) As String
-        Dim PASS_PHRASE As String = "<PASS_PHRASE>"        ' can be any string
-        Dim SALT_VALUE As String = "<SALT_VALUE>"        ' can be any string
+        Dim PASS_PHRASE As String = "<PASSPHRASE>"        ' can be any string
+        Dim SALT_VALUE As String = "<SALT-VALUE>"        ' can be any string
         Dim HASH_ALGORITHM As String = "SHA1"
         Dim PASSWORD_ITERATIONS As Integer = 2                  ' can be any number
-        Dim INITIAL_VECTOR As String = "<INIT_VECTOR_16>" ' must be 16 bytes
+        Dim INITIAL_VECTOR As String = "<INIT-VECTOR-16>" ' must be 16 bytes
         Dim KEY_SIZE As Integer = 256
         Try
             Dim Reuslt = encyption.RijndaelSimple.Decrypt(strCode, PASS_PHRASE, SALT_VALUE, HASH_ALGORITHM, PASSWORD_ITERATIONS, INITIAL_VECTOR, KEY_SIZE)

@@ -1,0 +1,34 @@
+''' <summary>
+''' The window of one computer, titled with its name: the script output and the computer's SCCM
+''' collections, with the actions that open for it.
+''' </summary>
+Public Class FrmComputer
+
+    ''' <summary>
+    ''' Script output made ready to show in txtOutput: trimmed and ending in a line break.
+    ''' </summary>
+    Public Function FrtOutputText(Text As String) As String
+        Return Trim(Text) & vbCrLf
+    End Function
+
+    Private Sub btnAddCollection_Click(sender As Object, e As EventArgs) Handles btnAddCollection.Click
+        Dim frm As New AddtoCollection
+        frm.Owner = Me
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
+    Private Sub btnReRunAdvert_Click(sender As Object, e As EventArgs) Handles btnReRunAdvert.Click
+        Dim frm As New FrmReRunAdverrt
+        frm.Owner = Me
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+
+    Private Sub btnRebuild_Click(sender As Object, e As EventArgs) Handles btnRebuild.Click
+        Dim frm As New AddNewDevice("Rebuild", Text)
+        frm.Owner = Me
+        frm.ShowDialog()
+        frm.Dispose()
+    End Sub
+End Class

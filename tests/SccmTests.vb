@@ -1,0 +1,122 @@
+Imports DST
+
+Public Class SccmTests
+    Private Shared ReadOnly WithSite() As String = {"Settings/License/ShowWarningMsg=False", "Settings/SCCM/Site=DST", "Settings/SCCM/SiteServer=sccm01.example.local"}
+
+    Private Shared Function Members(collection As String) As String
+        Dim text = Site()
+        Dim at = text.IndexOf("""Name"": """ & collection & """")
+        Return text.Substring(at, text.IndexOf("]", at) - at)
+    End Function
+
+    <Fact>
+    Public Sub AddToCollectionListsWhatTheWindowLacksAndAddsTheCheckedOnes()
+        Reset(WithSite)
+        Dim window = Start("PC01")
+        window.lvSCCM.Items.Add(New ListViewItem({"All Laptops - DST00023", "DST00023"}) With {.Tag = "DST00023"})
+        Dim listed As String() = Nothing
+        Answer(Of AddtoCollection)(Sub(f)
+                                       listed = f.ListViewEx1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
+                                       ' PC01 is already in Office 365: that one fails, the next one must still be added.
+                                       f.ListViewEx1.Items("DST00020").Checked = True
+                                       f.ListViewEx1.Items("DST00024").Checked = True
+                                       f.ListViewEx1.Items("DST00022").Checked = True
+                                       f.ButtonX2.PerformClick()
+                                   End Sub)
+        window.btnAddCollection.PerformClick()
+
+        Assert.Equal({"Engineering Tools", "Finance Apps", "Office 365", "Pilot Updates"}, listed)
+        Assert.Contains("Error: PC01 is already a direct member of 'Office 365'.", window.txtOutput.Text)
+        Assert.Contains("#Success# PC01 added to 'Engineering Tools'.", window.txtOutput.Text)
+        Assert.Contains("PC01", Members("Engineering Tools"))
+        Assert.Equal({"DST00023", "DST00022"}, window.lvSCCM.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)))
+        Assert.Null(GlobalVar.args("Collection"))
+    End Sub
+
+    <Fact>
+    Public Sub ReRunAdvertMarksAppsAndPackagesAndReRunsTheChosenOne()
+        Reset(WithSite)
+        Dim window = Start("PC01")
+        Dim kinds As New Dictionary(Of String, String)
+        Answer(Of FrmReRunAdverrt)(Sub(f)
+                                       For Each item As ListViewItem In f.lvRerun.Items
+                                           kinds(item.Text) = item.ImageKey
+                                       Next
+                                       f.lvRerun.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "7-Zip").Selected = True
+                                       f.BtnOk.PerformClick()
+                                   End Sub)
+        window.btnReRunAdvert.PerformClick()
+
+        Assert.Equal("APP", kinds("Microsoft 365 Apps"))
+        Assert.Equal("PKG", kinds("7-Zip"))
+        Assert.Equal("PKG", kinds("Pilot Cumulative Update"))
+        Assert.False(kinds.ContainsKey("SAP GUI"))
+        Assert.Contains("Re-run of '7-Zip' (DST00100) started on PC01", window.txtOutput.Text)
+        Assert.Matches("""Computer"":\s*""PC01"",\s*""SoftwareID"":\s*""DST00100""", Site())
+    End Sub
+
+    <Fact>
+    Public Sub ColumnsSortOnClick()
+        Reset(WithSite)
+        Dim window = Start("PC01")
+        Dim ids As String() = Nothing
+        Answer(Of FrmReRunAdverrt)(Sub(f)
+                                       f.lvRerun.Sorting = SortOrder.None
+                                       f.lvRerun.GetType().GetMethod("OnColumnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(f.lvRerun, {New ColumnClickEventArgs(1)})
+                                       ids = f.lvRerun.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray()
+                                       f.BtnCancel.PerformClick()
+                                   End Sub)
+        window.btnReRunAdvert.PerformClick()
+        Assert.Equal(ids.OrderBy(Function(s) s, StringComparer.CurrentCulture), ids)
+        Assert.StartsWith("DST", ids(0))
+    End Sub
+
+    <Fact>
+    Public Sub AddNewDeviceImportsIntoTheChosenBuildCollectionAndRefusesBadInput()
+        Reset(WithSite)
+        Start()
+        Dim refused As New List(Of String)
+        Dim output As String = Nothing
+        Answer(Of AddNewDevice)(Sub(f)
+                                    f.txtMacAddress.Text = "00:1A:2B:3C:4D:5E"
+                                    f.ButtonX2.PerformClick()
+                                    refused.Add(f.SuperValidator1.LastFailedValidationResults.Count & f.RichTextBoxEx1.Text.Trim())
+                                    f.txtDeviceName.Text = "KIOSK-Lobby"
+                                    f.txtMacAddress.Text = "00:1A:2B:3C:4D"
+                                    f.ButtonX2.PerformClick()
+                                    refused.Add(f.SuperValidator1.LastFailedValidationResults.Count & f.RichTextBoxEx1.Text.Trim())
+                                    f.cbGuid.Checked = True
+                                    f.txtMacAddress.Text = "4C4C4544-0042-3510-8052-B4C04F4B4E31"
+                                    f.cBuildCollections.Text = "Build - Kiosk"
+                                    f.ButtonX2.PerformClick()
+                                    output = f.RichTextBoxEx1.Text
+                                    f.ButtonX1.PerformClick()
+                                End Sub)
+        MainWindow().AddNewToolStripMenuItem.PerformClick()
+
+        Assert.Equal({"1", "1"}, refused)
+        Assert.Contains("KIOSK-Lobby imported (4C4C4544-0042-3510-8052-B4C04F4B4E31) into build collection 'Build - Kiosk'.", output)
+        Assert.Contains("KIOSK-Lobby", Members("Build - Kiosk"))
+        Assert.Null(GlobalVar.args("InputBox1"))
+    End Sub
+
+    <Fact>
+    Public Sub RebuildPutsTheComputerInTheBuildCollectionAgain()
+        Reset(WithSite)
+        Dim window = Start("PC02")
+        Dim title As String = Nothing, output As String = Nothing, locked As Boolean
+        Answer(Of AddNewDevice)(Sub(f)
+                                    title = f.Text
+                                    locked = Not f.txtDeviceName.Enabled AndAlso Not f.ButtonX2.Enabled AndAlso f.txtDeviceName.Text = "PC02"
+                                    f.ButtonX3.PerformClick()
+                                    output = f.RichTextBoxEx1.Text
+                                    f.ButtonX1.PerformClick()
+                                End Sub)
+        window.btnRebuild.PerformClick()
+
+        Assert.Equal("Rebuild Device", title)
+        Assert.True(locked)
+        Assert.Contains("PC02 added to build collection 'Build - Windows 11'; it will be rebuilt.", output)
+        Assert.Contains("PC02", Members("Build - Windows 11"))
+    End Sub
+End Class
