@@ -11,6 +11,8 @@ Public Class FrmComputer
         Return Trim(Text) & vbCrLf
     End Function
 
+    ' Each action's form reads this window as its Owner. Owner is set before ShowDialog because
+    ' ShowDialog(Me) makes the MDI parent the owner under Mono.
     Private Sub btnAddCollection_Click(sender As Object, e As EventArgs) Handles btnAddCollection.Click
         Dim frm As New AddtoCollection
         frm.Owner = Me

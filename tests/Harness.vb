@@ -92,6 +92,14 @@ Public Module Harness
         Return Global.DST.My.MyProject.Forms.frmmain
     End Function
 
+    ''' <summary>Answers the next directory picker with one computer.</summary>
+    Public Sub PickFromDirectory(computer As String)
+        Answer(Of Form)(Sub(f)
+                            DirectCast(f.Controls.Find("lstComputers", True)(0), ListBox).SelectedItem = computer
+                            DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
+                        End Sub, Function(f) f.Text = "Select Computer")
+    End Sub
+
     ''' <summary>Clicks a control as the mouse does (labels and the text boxes' buttons too).</summary>
     Public Sub ClickOn(c As Control)
         GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(c, {EventArgs.Empty})

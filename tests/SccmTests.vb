@@ -12,25 +12,23 @@ Public Class SccmTests
     <Fact>
     Public Sub AddToCollectionListsWhatTheWindowLacksAndAddsTheCheckedOnes()
         Reset(WithSite)
-        Dim window = Start("PC01")
-        window.lvSCCM.Items.Add(New ListViewItem({"All Laptops - DST00023", "DST00023"}) With {.Tag = "DST00023"})
+        Dim window = Start("PC02")
+        window.lvSCCM.Items.Add(New ListViewItem({"Office 365 - DST00020", "DST00020"}) With {.Tag = "DST00020"})
         Dim listed As String() = Nothing
         Answer(Of AddtoCollection)(Sub(f)
                                        listed = f.ListViewEx1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
-                                       ' PC01 is already in Office 365: that one fails, the next one must still be added.
-                                       f.ListViewEx1.Items("DST00020").Checked = True
-                                       f.ListViewEx1.Items("DST00024").Checked = True
+                                       ' PC02 is already in Engineering Tools: that one fails, the next one must still be added.
                                        f.ListViewEx1.Items("DST00022").Checked = True
+                                       f.ListViewEx1.Items("DST00021").Checked = True
                                        f.ButtonX2.PerformClick()
                                    End Sub)
         window.btnAddCollection.PerformClick()
 
-        Assert.Equal({"Engineering Tools", "Finance Apps", "Office 365", "Pilot Updates"}, listed)
-        Assert.Contains("Error: PC01 is already a direct member of 'Office 365'.", window.txtOutput.Text)
-        Assert.Contains("#Success# PC01 added to 'Engineering Tools'.", window.txtOutput.Text)
-        Assert.Contains("PC01", Members("Engineering Tools"))
-        Assert.Equal({"DST00023", "DST00022"}, window.lvSCCM.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)))
-        Assert.Null(GlobalVar.args("Collection"))
+        Assert.Equal({"All Laptops", "Engineering Tools", "Finance Apps", "Pilot Updates"}, listed)
+        Assert.Contains("Error: PC02 is already a direct member of 'Engineering Tools'.", window.txtOutput.Text)
+        Assert.Contains("#Success# PC02 added to 'Finance Apps'.", window.txtOutput.Text)
+        Assert.Contains("PC02", Members("Finance Apps"))
+        Assert.Equal({"DST00020", "DST00021"}, window.lvSCCM.Items.Cast(Of ListViewItem).Select(Function(i) CStr(i.Tag)))
     End Sub
 
     <Fact>
@@ -72,7 +70,7 @@ Public Class SccmTests
     End Sub
 
     <Fact>
-    Public Sub AddNewDeviceImportsIntoTheChosenBuildCollectionAndRefusesBadInput()
+    Public Sub AddNewDeviceImportsIntoTheChosenBuildCollectionWithTheCopiedPCsAndRefusesBadInput()
         Reset(WithSite)
         Start()
         Dim refused As New List(Of String)
@@ -88,16 +86,42 @@ Public Class SccmTests
                                     f.cbGuid.Checked = True
                                     f.txtMacAddress.Text = "4C4C4544-0042-3510-8052-B4C04F4B4E31"
                                     f.cBuildCollections.Text = "Build - Kiosk"
+                                    PickFromDirectory("PC02")
+                                    ClickOn(f.strCopyPC.Controls(0))
+                                    ClickOn(f.strCopyPC.Controls(1))
+                                    refused.Add(f.strCopyPC.Text)
+                                    PickFromDirectory("Laptop-0042")
+                                    ClickOn(f.strCopyPC.Controls(0))
                                     f.ButtonX2.PerformClick()
                                     output = f.RichTextBoxEx1.Text
                                     f.ButtonX1.PerformClick()
                                 End Sub)
         MainWindow().AddNewToolStripMenuItem.PerformClick()
 
-        Assert.Equal({"1", "1"}, refused)
+        Assert.Equal({"1", "1", ""}, refused)
         Assert.Contains("KIOSK-Lobby imported (4C4C4544-0042-3510-8052-B4C04F4B4E31) into build collection 'Build - Kiosk'.", output)
+        Assert.Contains("KIOSK-Lobby added to 'All Laptops' (copied from Laptop-0042).", output)
         Assert.Contains("KIOSK-Lobby", Members("Build - Kiosk"))
+        Assert.Contains("KIOSK-Lobby", Members("All Laptops"))
+        Assert.DoesNotContain("KIOSK-Lobby", Members("Engineering Tools"))
         Assert.Null(GlobalVar.args("InputBox1"))
+    End Sub
+
+    <Fact>
+    Public Sub TheAddNewDeviceSettingRunsAScriptOfItsOwnInstead()
+        Reset("Settings/License/ShowWarningMsg=False", "Settings/SCCM/Site=DST", "Settings/AddNewDevice=CustomAdd.ps1")
+        Dim script = Path.Combine(Application.StartupPath, "Scripts", "CustomAdd.ps1")
+        Dim marker = Path.Combine(Path.GetTempPath(), "dst-custom-add.txt")
+        File.WriteAllText(script, "param($Site) Set-Content -LiteralPath '" & marker & "' -Value ""site $Site""")
+        File.Delete(marker)
+        Try
+            Start()
+            MainWindow().AddNewToolStripMenuItem.PerformClick()
+            Assert.Equal("site DST", File.ReadAllText(marker).Trim())
+            Assert.Empty(Application.OpenForms.OfType(Of AddNewDevice)())
+        Finally
+            File.Delete(script)
+        End Try
     End Sub
 
     <Fact>

@@ -34,11 +34,7 @@ Public Class SearchTests
         Reset()
         Using search As New frmSearch
             search.Show()
-            Answer(Of Form)(Sub(f)
-                                Dim list = DirectCast(f.Controls.Find("lstComputers", True)(0), ListBox)
-                                list.SelectedItem = "ws-finance-07"
-                                DirectCast(f.Controls.Find("btnOK", True)(0), Button).PerformClick()
-                            End Sub, Function(f) f.Text = "Select Computer")
+            PickFromDirectory("ws-finance-07")
             ClickOn(search.txtComputerName.Controls(0))
             Assert.Equal("ws-finance-07", search.txtComputerName.Text)
         End Using

@@ -284,7 +284,7 @@ Namespace DevComponents.DotNetBar.Controls
         Public Sub New()
             _host = New InputButtonHost(Me)
             _host.Add(ButtonCustom, Sub() RaiseEvent ButtonCustomClick(Me, EventArgs.Empty), "...")
-            _host.Add(ButtonCustom2, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty), "...")
+            _host.Add(ButtonCustom2, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty), "X")
             AddHandler _watermark.Click, Sub() Focus()
             Controls.Add(_watermark)
         End Sub
