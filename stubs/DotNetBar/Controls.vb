@@ -287,6 +287,12 @@ Namespace DevComponents.DotNetBar.Controls
             _host.Add(ButtonCustom2, Sub() RaiseEvent ButtonCustom2Click(Me, EventArgs.Empty), "X")
             AddHandler _watermark.Click, Sub() Focus()
             Controls.Add(_watermark)
+            AddHandler TextChanged, AddressOf UpdateWatermark
+            AddHandler GotFocus, AddressOf UpdateWatermark
+            AddHandler LostFocus, AddressOf UpdateWatermark
+            AddHandler Resize, AddressOf UpdateWatermark
+            AddHandler BackColorChanged, AddressOf UpdateWatermark
+            AddHandler ReadOnlyChanged, AddressOf UpdateWatermark
         End Sub
 
         Public ReadOnly Property Border As New ElementStyle
@@ -328,36 +334,6 @@ Namespace DevComponents.DotNetBar.Controls
             _watermark.Visible = show
         End Sub
 
-        Protected Overrides Sub OnTextChanged(e As EventArgs)
-            MyBase.OnTextChanged(e)
-            UpdateWatermark()
-        End Sub
-
-        Protected Overrides Sub OnGotFocus(e As EventArgs)
-            MyBase.OnGotFocus(e)
-            UpdateWatermark()
-        End Sub
-
-        Protected Overrides Sub OnLostFocus(e As EventArgs)
-            MyBase.OnLostFocus(e)
-            UpdateWatermark()
-        End Sub
-
-        Protected Overrides Sub OnResize(e As EventArgs)
-            MyBase.OnResize(e)
-            UpdateWatermark()
-        End Sub
-
-        Protected Overrides Sub OnBackColorChanged(e As EventArgs)
-            MyBase.OnBackColorChanged(e)
-            UpdateWatermark()
-        End Sub
-
-        Protected Overrides Sub OnReadOnlyChanged(e As EventArgs)
-            MyBase.OnReadOnlyChanged(e)
-            UpdateWatermark()
-        End Sub
-
         Protected Overrides Sub OnHandleCreated(e As EventArgs)
             MyBase.OnHandleCreated(e)
             _host.Arrange()
@@ -396,13 +372,7 @@ Namespace DevComponents.DotNetBar.Controls
         Protected Overrides Sub OnDrawItem(e As DrawItemEventArgs)
             e.DrawBackground()
             If e.Index >= 0 AndAlso e.Index < Items.Count Then
-                Dim item As Object = Items(e.Index)
-                Dim text As String
-                Try
-                    text = GetItemText(item)
-                Catch
-                    text = Convert.ToString(item)
-                End Try
+                Dim text As String = GetItemText(Items(e.Index))
                 TextRenderer.DrawText(e.Graphics, text, e.Font, e.Bounds, e.ForeColor, TextFormatFlags.VerticalCenter Or TextFormatFlags.Left Or TextFormatFlags.NoPrefix)
             End If
             e.DrawFocusRectangle()
