@@ -26,7 +26,7 @@ Namespace DevComponents.DotNetBar
         ''' <summary>Raised after each edit, carrying the edited property's name.</summary>
         Public Event PropertyValueChanged As PropertyChangedEventHandler
 
-        Private ReadOnly _grid As New PropertyGrid With {.Dock = DockStyle.Fill, .ToolbarVisible = False}
+        Private ReadOnly _grid As New PropertyGrid With {.Dock = DockStyle.Fill, .ToolbarVisible = False, .AutoScaleMode = AutoScaleMode.None}
         Private _sort As ePropertySort = ePropertySort.CategorizedAlphabetical
         Private _helpType As ePropertyGridHelpType = ePropertyGridHelpType.Panel
 

@@ -1,6 +1,7 @@
 ' Stands in for the DevComponents DotNetBar library (a commercial UI library no registry serves):
 ' validation - SuperValidator running each control's validator (required text, regular expression),
-' listing the failures and showing their messages through an ErrorProvider.
+' listing the failures, showing their messages through an ErrorProvider and framing each failed
+' control in its validator's HighlightColor (Highlighter).
 Imports System.ComponentModel
 Imports System.Text.RegularExpressions
 
@@ -56,12 +57,34 @@ Namespace DevComponents.DotNetBar.Validator
         Public ReadOnly Property Validator As ValidatorBase
     End Class
 
-    ''' <summary>Marks failed controls on a form; here it only holds its settings.</summary>
+    ''' <summary>Marks failed controls on a form: a border of the colour around each, drawn on its container.</summary>
     Public Class Highlighter
         Inherits Component
 
+        Private ReadOnly _marks As New Dictionary(Of Control, eHighlightColor)
+
         Public Property ContainerControl As Control
         Public Property LicenseKey As String = ""
+
+        ''' <summary>Frames the control in the colour; None takes its frame away.</summary>
+        Public Sub SetHighlightColor(control As Control, color As eHighlightColor)
+            Dim parent = control.Parent
+            If parent Is Nothing Then Return
+            RemoveHandler parent.Paint, AddressOf PaintMarks
+            AddHandler parent.Paint, AddressOf PaintMarks
+            If color = eHighlightColor.None Then _marks.Remove(control) Else _marks(control) = color
+            parent.Invalidate()
+        End Sub
+
+        Private Sub PaintMarks(sender As Object, e As PaintEventArgs)
+            For Each mark In _marks.Where(Function(m) m.Key.Parent Is sender AndAlso m.Key.Visible)
+                Using pen As New Pen(Color.FromName(mark.Value.ToString()), 2)
+                    Dim r = mark.Key.Bounds
+                    r.Inflate(1, 1)
+                    e.Graphics.DrawRectangle(pen, r)
+                End Using
+            Next
+        End Sub
     End Class
 
     Public Class SuperValidator
@@ -88,6 +111,7 @@ Namespace DevComponents.DotNetBar.Validator
             If validator Is Nothing Then
                 _validators.Remove(control)
                 ErrorProvider?.SetError(control, "")
+                Highlighter?.SetHighlightColor(control, eHighlightColor.None)
             Else
                 _validators(control) = validator
             End If
@@ -100,6 +124,7 @@ Namespace DevComponents.DotNetBar.Validator
                 Dim ok As Boolean = Not Enabled OrElse pair.Value.Validate(pair.Key)
                 If Not ok Then _failed.Add(New ValidationResult(pair.Key, pair.Value))
                 ErrorProvider?.SetError(pair.Key, If(ok, "", pair.Value.ErrorMessage))
+                Highlighter?.SetHighlightColor(pair.Key, If(ok, eHighlightColor.None, pair.Value.HighlightColor))
             Next
             Return _failed.Count = 0
         End Function
