@@ -11,25 +11,26 @@ Public Class FrmComputer
         Return Trim(Text) & vbCrLf
     End Function
 
-    ' Each action's form reads this window as its Owner. Owner is set before ShowDialog because
-    ' ShowDialog(Me) makes the MDI parent the owner under Mono.
+    ' Each action's form reads this window as its Owner. Under Mono ShowDialog makes another window
+    ' the owner (the MDI parent for ShowDialog(Me); for ShowDialog(), inside a running program, the
+    ' active window that a window manager reports), so Owner is set once the form's handle exists.
     Private Sub btnAddCollection_Click(sender As Object, e As EventArgs) Handles btnAddCollection.Click
         Dim frm As New AddtoCollection
-        frm.Owner = Me
+        AddHandler frm.HandleCreated, Sub() frm.Owner = Me
         frm.ShowDialog()
         frm.Dispose()
     End Sub
 
     Private Sub btnReRunAdvert_Click(sender As Object, e As EventArgs) Handles btnReRunAdvert.Click
         Dim frm As New FrmReRunAdverrt
-        frm.Owner = Me
+        AddHandler frm.HandleCreated, Sub() frm.Owner = Me
         frm.ShowDialog()
         frm.Dispose()
     End Sub
 
     Private Sub btnRebuild_Click(sender As Object, e As EventArgs) Handles btnRebuild.Click
         Dim frm As New AddNewDevice("Rebuild", Text)
-        frm.Owner = Me
+        AddHandler frm.HandleCreated, Sub() frm.Owner = Me
         frm.ShowDialog()
         frm.Dispose()
     End Sub

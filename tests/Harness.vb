@@ -56,22 +56,16 @@ Public Module Harness
         tm.Start()
     End Sub
 
-    ''' <summary>Runs the message loop until the condition holds (or a minute passes).</summary>
-    Public Function Pump(condition As Func(Of Boolean)) As Boolean
-        Dim stopAt = Now.AddSeconds(60)
-        Do Until condition() OrElse Now > stopAt
-            Application.DoEvents()
-            Threading.Thread.Sleep(20)
-        Loop
-        Return condition()
-    End Function
-
     ''' <summary>
-    ''' Starts the main window as My.Application does; the Search dialog it opens is answered with
-    ''' computer (Cancel when Nothing). Gives the computer window that opened, if any.
+    ''' Starts the program as My.Application does: the main window in Application.Run with an
+    ''' ApplicationContext. The Search dialog it opens is answered with computer (Cancel when Nothing);
+    ''' then act, if any, runs in the program's message loop with the computer window that opened, and
+    ''' the loop ends with the windows left open (or, stuck, after a minute). Gives that window, if any.
     ''' </summary>
-    Public Function Start(Optional computer As String = Nothing) As FrmComputer
-        Dim answered As Boolean = False
+    Public Function Start(Optional computer As String = Nothing, Optional act As Action(Of FrmComputer) = Nothing) As FrmComputer
+        Dim main = MainWindow()
+        Dim context As New ApplicationContext(main)
+        Dim failure As Exception = Nothing
         Answer(Of frmSearch)(Sub(f)
                                  If computer Is Nothing Then
                                      f.ButtonX2.PerformClick()
@@ -79,11 +73,25 @@ Public Module Harness
                                      f.txtComputerName.Text = computer
                                      f.btnSearch.PerformClick()
                                  End If
-                                 answered = True
                              End Sub)
-        Dim main = MainWindow()
-        main.Show()
-        Pump(Function() answered)
+        ' The main window's own Shown handler, which opens the Search dialog, runs first.
+        AddHandler main.Shown, Sub() main.BeginInvoke(Sub()
+                                                          Try
+                                                              act?.Invoke(main.MdiChildren.OfType(Of FrmComputer)().FirstOrDefault())
+                                                          Catch ex As Exception
+                                                              failure = ex
+                                                          End Try
+                                                          context.ExitThread()
+                                                      End Sub)
+        Dim watchdog As New Timer With {.Interval = 60000}
+        AddHandler watchdog.Tick, Sub()
+                                      failure = New TimeoutException("The program was still running after a minute.")
+                                      Application.Exit()
+                                  End Sub
+        watchdog.Start()
+        Application.Run(context)
+        watchdog.Dispose()
+        If failure IsNot Nothing Then Runtime.ExceptionServices.ExceptionDispatchInfo.Capture(failure).Throw()
         Return main.MdiChildren.OfType(Of FrmComputer)().FirstOrDefault()
     End Function
 

@@ -12,8 +12,6 @@ Public Class SccmTests
     <Fact>
     Public Sub AddToCollectionListsWhatTheWindowLacksAndAddsTheCheckedOnes()
         Reset(WithSite)
-        Dim window = Start("PC02")
-        window.lvSCCM.Items.Add(New ListViewItem({"Office 365 - DST00020", "DST00020"}) With {.Tag = "DST00020"})
         Dim listed As String() = Nothing
         Answer(Of AddtoCollection)(Sub(f)
                                        listed = f.ListViewEx1.Items.Cast(Of ListViewItem).Select(Function(i) i.Text).ToArray()
@@ -22,7 +20,10 @@ Public Class SccmTests
                                        f.ListViewEx1.Items("DST00021").Checked = True
                                        f.ButtonX2.PerformClick()
                                    End Sub)
-        window.btnAddCollection.PerformClick()
+        Dim window = Start("PC02", Sub(w)
+                                       w.lvSCCM.Items.Add(New ListViewItem({"Office 365 - DST00020", "DST00020"}) With {.Tag = "DST00020"})
+                                       w.btnAddCollection.PerformClick()
+                                   End Sub)
 
         Assert.Equal({"All Laptops", "Engineering Tools", "Finance Apps", "Pilot Updates"}, listed)
         Assert.Contains("Error: PC02 is already a direct member of 'Engineering Tools'.", window.txtOutput.Text)
@@ -34,7 +35,6 @@ Public Class SccmTests
     <Fact>
     Public Sub ReRunAdvertMarksAppsAndPackagesAndReRunsTheChosenOne()
         Reset(WithSite)
-        Dim window = Start("PC01")
         Dim kinds As New Dictionary(Of String, String)
         Answer(Of FrmReRunAdverrt)(Sub(f)
                                        For Each item As ListViewItem In f.lvRerun.Items
@@ -43,7 +43,7 @@ Public Class SccmTests
                                        f.lvRerun.Items.Cast(Of ListViewItem).First(Function(i) i.Text = "7-Zip").Selected = True
                                        f.BtnOk.PerformClick()
                                    End Sub)
-        window.btnReRunAdvert.PerformClick()
+        Dim window = Start("PC01", Sub(w) w.btnReRunAdvert.PerformClick())
 
         Assert.Equal("APP", kinds("Microsoft 365 Apps"))
         Assert.Equal("PKG", kinds("7-Zip"))
@@ -56,7 +56,6 @@ Public Class SccmTests
     <Fact>
     Public Sub ColumnsSortOnClick()
         Reset(WithSite)
-        Dim window = Start("PC01")
         Dim ids As String() = Nothing
         Answer(Of FrmReRunAdverrt)(Sub(f)
                                        f.lvRerun.Sorting = SortOrder.None
@@ -64,7 +63,7 @@ Public Class SccmTests
                                        ids = f.lvRerun.Items.Cast(Of ListViewItem).Select(Function(i) i.SubItems(1).Text).ToArray()
                                        f.BtnCancel.PerformClick()
                                    End Sub)
-        window.btnReRunAdvert.PerformClick()
+        Start("PC01", Sub(w) w.btnReRunAdvert.PerformClick())
         Assert.Equal(ids.OrderBy(Function(s) s, StringComparer.CurrentCulture), ids)
         Assert.StartsWith("DST", ids(0))
     End Sub
@@ -72,7 +71,6 @@ Public Class SccmTests
     <Fact>
     Public Sub AddNewDeviceImportsIntoTheChosenBuildCollectionWithTheCopiedPCsAndRefusesBadInput()
         Reset(WithSite)
-        Start()
         Dim refused As New List(Of String)
         Dim output As String = Nothing
         Answer(Of AddNewDevice)(Sub(f)
@@ -96,7 +94,7 @@ Public Class SccmTests
                                     output = f.RichTextBoxEx1.Text
                                     f.ButtonX1.PerformClick()
                                 End Sub)
-        MainWindow().AddNewToolStripMenuItem.PerformClick()
+        Start(Nothing, Sub(w) MainWindow().AddNewToolStripMenuItem.PerformClick())
 
         Assert.Equal({"1", "1", ""}, refused)
         Assert.Contains("KIOSK-Lobby imported (4C4C4544-0042-3510-8052-B4C04F4B4E31) into build collection 'Build - Kiosk'.", output)
@@ -115,8 +113,7 @@ Public Class SccmTests
         File.WriteAllText(script, "param($Site) Set-Content -LiteralPath '" & marker & "' -Value ""site $Site""")
         File.Delete(marker)
         Try
-            Start()
-            MainWindow().AddNewToolStripMenuItem.PerformClick()
+            Start(Nothing, Sub(w) MainWindow().AddNewToolStripMenuItem.PerformClick())
             Assert.Equal("site DST", File.ReadAllText(marker).Trim())
             Assert.Empty(Application.OpenForms.OfType(Of AddNewDevice)())
         Finally
@@ -127,7 +124,6 @@ Public Class SccmTests
     <Fact>
     Public Sub RebuildPutsTheComputerInTheBuildCollectionAgain()
         Reset(WithSite)
-        Dim window = Start("PC02")
         Dim title As String = Nothing, output As String = Nothing, locked As Boolean
         Answer(Of AddNewDevice)(Sub(f)
                                     title = f.Text
@@ -136,7 +132,7 @@ Public Class SccmTests
                                     output = f.RichTextBoxEx1.Text
                                     f.ButtonX1.PerformClick()
                                 End Sub)
-        window.btnRebuild.PerformClick()
+        Start("PC02", Sub(w) w.btnRebuild.PerformClick())
 
         Assert.Equal("Rebuild Device", title)
         Assert.True(locked)

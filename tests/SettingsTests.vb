@@ -5,7 +5,6 @@ Public Class SettingsTests
     <Fact>
     Public Sub AnEditIsSavedAndReachesTheScriptArguments()
         Reset("Settings/License/ShowWarningMsg=False", "Settings/SCCM/SiteServer=sccm01.example.local")
-        Start()
         Dim shown As String = Nothing
         Answer(Of frmSettings)(Sub(f)
                                    shown = f.PGProperties.SiteServer
@@ -13,7 +12,7 @@ Public Class SettingsTests
                                    Edit(f, "Domains", "CORP,LAB")
                                    f.Close()
                                End Sub)
-        MainWindow().SettingsToolStripMenuItem.PerformClick()
+        Start(Nothing, Sub(w) MainWindow().SettingsToolStripMenuItem.PerformClick())
 
         Assert.Equal("sccm01.example.local", shown)
         Assert.Equal("sccm02.example.local", XML.Read_XML_Value(SettingsFile, "Settings/SCCM", "SiteServer", ""))
@@ -27,12 +26,11 @@ Public Class SettingsTests
     <Fact>
     Public Sub APasswordIsSavedEncryptedAndSurvivesARestart()
         Reset("Settings/License/ShowWarningMsg=False")
-        Start()
         Answer(Of frmSettings)(Sub(f)
                                    Edit(f, "SQLPassword", "s3cret'pw")
                                    f.Close()
                                End Sub)
-        MainWindow().SettingsToolStripMenuItem.PerformClick()
+        Start(Nothing, Sub(w) MainWindow().SettingsToolStripMenuItem.PerformClick())
         Dim saved = XML.Read_XML_Value(SettingsFile, "Settings/UserAccounts", "SQLPassword", "")
         Assert.NotEqual("", saved)
         Assert.DoesNotContain("s3cret", saved)
