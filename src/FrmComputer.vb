@@ -14,24 +14,21 @@ Public Class FrmComputer
     ' Each action's form reads this window as its Owner. Under Mono ShowDialog makes another window
     ' the owner (the MDI parent for ShowDialog(Me); for ShowDialog(), inside a running program, the
     ' active window that a window manager reports), so Owner is set once the form's handle exists.
-    Private Sub btnAddCollection_Click(sender As Object, e As EventArgs) Handles btnAddCollection.Click
-        Dim frm As New AddtoCollection
+    Private Sub ShowAction(frm As Form)
         AddHandler frm.HandleCreated, Sub() frm.Owner = Me
         frm.ShowDialog()
         frm.Dispose()
+    End Sub
+
+    Private Sub btnAddCollection_Click(sender As Object, e As EventArgs) Handles btnAddCollection.Click
+        ShowAction(New AddtoCollection)
     End Sub
 
     Private Sub btnReRunAdvert_Click(sender As Object, e As EventArgs) Handles btnReRunAdvert.Click
-        Dim frm As New FrmReRunAdverrt
-        AddHandler frm.HandleCreated, Sub() frm.Owner = Me
-        frm.ShowDialog()
-        frm.Dispose()
+        ShowAction(New FrmReRunAdverrt)
     End Sub
 
     Private Sub btnRebuild_Click(sender As Object, e As EventArgs) Handles btnRebuild.Click
-        Dim frm As New AddNewDevice("Rebuild", Text)
-        AddHandler frm.HandleCreated, Sub() frm.Owner = Me
-        frm.ShowDialog()
-        frm.Dispose()
+        ShowAction(New AddNewDevice("Rebuild", Text))
     End Sub
 End Class
