@@ -49,10 +49,15 @@ Module Registry
                     keyinstaller = HKLM.OpenSubKey("Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall")
 
                 End If
+                ' A 32-bit Windows has no Wow6432Node uninstall key.
+                If keyinstaller Is Nothing Then Continue For
                 For Each strItem As String In keyinstaller.GetSubKeyNames()
                     ' Subkeys named KB... are updates.
                     If strItem.ToString.StartsWith("KB") Then Continue For
 
+                    ' Closes the previous product's key, which a Continue For or the installer branch
+                    ' leaves open.
+                    If key IsNot Nothing Then key.Close()
                     If i = 1 Then
                         key = HKLM.OpenSubKey("Software\Microsoft\Windows\currentVersion\Uninstall\" & strItem.ToString)
                     End If
@@ -83,12 +88,12 @@ Module Registry
                         publisher = keyprods.GetValue("Publisher", Nothing)
                         installed = keyprods.GetValue("InstallDate", Nothing)
                         ' InstallDate is read as yyyyMMdd and rewritten as dd/MM/yyyy. A value
-                        ' shorter than eight characters throws and ends the whole scan.
-                        If installed <> Nothing Then installed = installed.Substring(6, 2) & "/" & installed.Substring(4, 2) & "/" & installed.Substring(0, 4)
+                        ' shorter than eight characters is kept as it is.
+                        If installed <> Nothing AndAlso installed.Length >= 8 Then installed = installed.Substring(6, 2) & "/" & installed.Substring(4, 2) & "/" & installed.Substring(0, 4)
                         keyprods.Close()
                     Else
                         installed = key.GetValue("InstallDate", Nothing)
-                        If installed <> Nothing Then installed = installed.Substring(6, 2) & "/" & installed.Substring(4, 2) & "/" & installed.Substring(0, 4)
+                        If installed <> Nothing AndAlso installed.Length >= 8 Then installed = installed.Substring(6, 2) & "/" & installed.Substring(4, 2) & "/" & installed.Substring(0, 4)
                         version = key.GetValue("DisplayVersion", Nothing)
                         publisher = key.GetValue("Publisher", Nothing)
                         key.Close()
@@ -101,6 +106,7 @@ Module Registry
                 keyinstaller.Close()
             Next
             key.Close()
+            If installer IsNot Nothing Then installer.Close()
             HKLM.Close()
             Return dsttable
         Catch ex As Exception

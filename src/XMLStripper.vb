@@ -98,8 +98,9 @@ Module XMLStripper
                                 End If
                         End Select
                         ' Moving the counter to the closing quote skips the quoted value, so "<",
-                        ' ">", "=" or "/" inside it are not parsed as markup.
-                        l_CharAsc = l_AttribEnd
+                        ' ">", "=" or "/" inside it are not parsed as markup. A quote with no
+                        ' closing quote is passed over alone.
+                        If l_AttribEnd > 0 Then l_CharAsc = l_AttribEnd
                     Else
                         l_CurTag &= l_CurChar
                     End If
@@ -116,7 +117,7 @@ Module XMLStripper
                                 l_CurTag &= vbCrLf
                             End If
                             'Zero the NoMarkup string
-                            l_NoMarkup = Nothing
+                            l_NoMarkup = ""
                         End If
                         l_CurTag &= l_CurChar
                     End If
@@ -165,9 +166,10 @@ Module XMLStripper
                     Next l_ECnt
                     ' If a check fails the entity stays, and the search resumes after it.
                     If Not l_FoundET Then
-                        ' Replaces every occurrence at once, then searches again from the start
-                        ' because the text has shrunk. Example: &#65; and &#x41; both become "A".
-                        p_Text = Replace(p_Text, "&#" & VB.IIf(l_IsHex, "x", "") & l_CurEntity & ";", ChrW(CInt(VB.IIf(l_IsHex, "&H", "") & l_CurEntity)), 1, -1)
+                        ' Replaces every occurrence of the reference as written, spaces and all, then
+                        ' searches again from the start because the text has shrunk. Example: &#65;
+                        ' and &#x41; both become "A".
+                        p_Text = Replace(p_Text, Mid(p_Text, l_NCRStart, l_SColon - l_NCRStart + 1), ChrW(CInt(VB.IIf(l_IsHex, "&H", "") & l_CurEntity)), 1, -1)
                         l_NCRStart = 0
                     End If
                 End If

@@ -29,7 +29,7 @@ Public Class frmSearch
     Private Sub btnSearch_Click(sender As Object, e As EventArgs) Handles btnSearch.Click
         Try
             GlobalVar.StrComputer = ""
-            Using ctx As New PrincipalContext(ContextType.Domain)
+            Using ctx As New PrincipalContext(ContextType.Domain, cbDomains.Text)
                 ' Computer accounts in Active Directory carry a trailing "$" in their account
                 ' name, so "PC01" is looked up as "PC01$".
                 Using user As Principal = Principal.FindByIdentity(ctx, txtComputerName.Text & "$")
@@ -60,9 +60,8 @@ Public Class frmSearch
     End Sub
 
     Private Sub txtComputerName_ButtonCustomClick(sender As Object, e As EventArgs) Handles txtComputerName.ButtonCustomClick
+        Dim objDlg As Tulpep.ActiveDirectoryObjectPicker.DirectoryObjectPickerDialog = Nothing
         Try
-            Dim objDlg As Tulpep.ActiveDirectoryObjectPicker.DirectoryObjectPickerDialog
-
             ' Create a new instance of the dialog
             objDlg = New Tulpep.ActiveDirectoryObjectPicker.DirectoryObjectPickerDialog()
 
@@ -87,8 +86,9 @@ Public Class frmSearch
 
             End If
             objDlg.Dispose()
-        Catch
-
+        Catch ex As Exception
+            If objDlg IsNot Nothing Then objDlg.Dispose()
+            MessageBoxEx.Show(ex.Message)
         End Try
     End Sub
 End Class

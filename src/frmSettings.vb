@@ -104,7 +104,7 @@ Public Class frmSettings
                     'Save SCCM Admin Password and create args
                     args.Remove("SCCMPassword")
                     XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "SCCMPassword", encryptedpassword2)
-                    args.Add("SCCMPassword", encryptedpassword2)
+                    args.Add("SCCMPassword", frmmain.ReadEncypt(encryptedpassword2))
 
                 Case "SQLUSER"
                     args.Remove("SQLUser")

@@ -18,6 +18,11 @@ Namespace System.DirectoryServices.AccountManagement
             If Names Is Nothing Then Throw New Exception("The server could not be contacted.")
         End Sub
 
+        ' The domain chosen by name: the one directory file answers for any name.
+        Public Sub New(contextType As ContextType, name As String)
+            Me.New(contextType)
+        End Sub
+
         Public Sub Dispose() Implements IDisposable.Dispose
         End Sub
     End Class
