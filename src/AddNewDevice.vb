@@ -353,7 +353,7 @@ Public Class AddNewDevice
       End If
       sObj.Dispose()
     Catch ex As Exception
-
+      MessageBox.Show(ex.Message)
     End Try
   End Sub
 

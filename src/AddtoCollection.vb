@@ -63,7 +63,7 @@ Public Class AddtoCollection
                 Dim arrResults() As String = Results.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 Dim sResults As String = ""
                 If arrResults.Count > 1 Then
-                    For x As Integer = 0 To arrResults.Count - 1 Step +2
+                    For x As Integer = 0 To arrResults.Count - 2 Step +2
                         Dub = False
                         For xx As Integer = 0 To CType(Me.Owner, FrmComputer).lvSCCM.Items.Count - 1
                             If CType(Me.Owner, FrmComputer).lvSCCM.Items.Item(xx).Tag = arrResults(x + 1).ToString Then

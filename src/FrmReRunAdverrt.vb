@@ -52,6 +52,7 @@ Public Class FrmReRunAdverrt
             LabelX3.Text = ""
 
             Dim output As String = PS.RunScript(ScriptPathSystem & "SCCMGetPkgsApps.ps1", args, Owner.Text, 0)
+            PS.ClosePS()
             ' Blank lines are dropped, so a blank name or ID shifts every later pair.
             Dim AOutput() As String = output.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
             Dim AdvertName As String = ""
@@ -71,8 +72,6 @@ Public Class FrmReRunAdverrt
                 lvRerun.Items.Add(item)
                 Counter += 1
             Next intI
-
-            PS.ClosePS()
 
             LabelX3.Text = Counter.ToString & " Adverts."
 

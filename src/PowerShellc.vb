@@ -59,6 +59,7 @@ Public Class PowerShellc
             ' return the results
             Return output.ToString.Trim()
         Catch ex As Exception
+            If MyPipeline IsNot Nothing Then MyPipeline.Dispose()
             Return ex.Message
         End Try
     End Function
@@ -82,6 +83,7 @@ Public Class PowerShellc
             txtresult.Clear()
 
         Catch
+            If MyPipeline IsNot Nothing Then MyPipeline.Dispose()
             Return False
         End Try
     End Function
@@ -123,6 +125,7 @@ Public Class PowerShellc
             Return sReturnval
 
         Catch ex As Exception
+            If MyPipeline IsNot Nothing Then MyPipeline.Dispose()
             Return ex.Message
         End Try
     End Function

@@ -10,6 +10,8 @@ Public Class frmmain
         Dim strComputer As String = ""
         Frm.ShowDialog(Me)
         If GlobalVar.StrComputer = "" Then
+            Frm.Dispose()
+            FrmComputer.Dispose()
             Exit Sub
         End If
         Me.Cursor = Cursors.WaitCursor
@@ -95,7 +97,7 @@ Public Class frmmain
                 Dim separator = New String() {vbCrLf}
                 Dim str As String() = results.Split(separator, StringSplitOptions.RemoveEmptyEntries)
                 Dim strbuildname As String = ""
-                For k = 0 To str.Count - 1 Step 2
+                For k = 0 To str.Count - 2 Step 2
                     GlobalVar.BuildCollections.Add(str(k), str(k + 1))
                 Next
             End If
@@ -152,7 +154,7 @@ Public Class frmmain
 
         ' Apply the theme
         Try
-            Dim strTheme As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/Branding", "Style", " Office2010Blue")
+            Dim strTheme As String = XML.Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/Branding", "Style", "Office2010Blue")
             Dim val As DevComponents.DotNetBar.eStyle
             For Each val In [Enum].GetValues(GetType(DevComponents.DotNetBar.eStyle))
                 If val.ToString = strTheme Then
@@ -218,6 +220,7 @@ Public Class frmmain
     Private Sub SettingsToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles SettingsToolStripMenuItem.Click
         Dim settings As New frmSettings
         settings.ShowDialog(Me.Owner)
+        settings.Dispose()
     End Sub
     Public Function ReadEncypt(ByVal strCode As String) As String
         Dim PASS_PHRASE As String = "<PASSPHRASE>"        ' can be any string
