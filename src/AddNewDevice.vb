@@ -304,21 +304,21 @@ Public Class AddNewDevice
     Try
       Dim r As New DsBrowseInfo()
       r.Size = Runtime.InteropServices.Marshal.SizeOf(GetType(DsBrowseInfo))
-      r.PathSize = 256
+      r.PathSize = DsBrowseInfo.MAX_PATH
       r.Caption = "OU to put in computer account in"
       r.Title = "Select a OU from the list."
-      r.ReturnFormat = 1
-      r.Flags = 589824
+      r.ReturnFormat = LibWrap.ADS_FORMAT_WINDOWS
+      r.Flags = LibWrap.DSBI_ENTIREDIRECTORY
       r.Root = "LDAP:"
-      ' A VB array bound of 256 gives 257 chars, one more than PathSize, which leaves room for the
+      ' A VB array bound of MAX_PATH gives one char more than PathSize, which leaves room for the
       ' terminator.
-      r.Path = New String(New Char(256) {})
+      r.Path = New String(New Char(DsBrowseInfo.MAX_PATH) {})
       r.OwnerHandle = Me.Handle
 
       Dim Rt As Integer = LibWrap.DsBrowseForContainerW(r)
-      ' A result of 1 means a container was chosen. Any other result, including cancel, clears an
-      ' OU that was already selected.
-      If Rt = 1 Then
+      ' BrowseOk means a container was chosen. Any other result, including cancel, clears an OU
+      ' that was already selected.
+      If Rt = LibWrap.BrowseStatus.BrowseOk Then
         txtbOU.Text = r.Path
       Else
         txtbOU.Text = ""
