@@ -8,7 +8,6 @@ Public Class AddtoCollection
         Try
             Cursor = Cursors.WaitCursor
             Dim I As Integer = 0
-            Dim CI As Integer = 0
             Dim m_PowerShellc As New PowerShellc
             ' The computer name is taken from the owner form's caption.
             Dim ComputerName As String = Owner.Text()
@@ -61,7 +60,6 @@ Public Class AddtoCollection
                 ' Output is read as alternating lines, a name and then its ID. Removing empty
                 ' entries keeps blank lines from shifting the pairs.
                 Dim arrResults() As String = Results.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
-                Dim sResults As String = ""
                 If arrResults.Count > 1 Then
                     For x As Integer = 0 To arrResults.Count - 2 Step +2
                         Dub = False

@@ -3,9 +3,6 @@ Public Class FrmReRunAdverrt
         Try
             If lvRerun.SelectedItems.Count = 1 Then
                 Cursor = Cursors.WaitCursor
-                'Get local and global counters
-                Dim Counter As Integer = 0
-                Dim FailCounter As Integer = 0
                 Dim PS As PowerShellc = New PowerShellc
                 'Get the Form caption for Error replies
                 Dim FormCaption As String = Owner.Text
@@ -55,7 +52,6 @@ Public Class FrmReRunAdverrt
             PS.ClosePS()
             ' Blank lines are dropped, so a blank name or ID shifts every later pair.
             Dim AOutput() As String = output.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
-            Dim AdvertName As String = ""
             ' Script output is read as line pairs, name then ID; an odd line count makes intI + 1
             ' run past the end, and the catch reports it after earlier pairs are listed.
             For intI As Integer = 0 To (AOutput.Count - 1) Step 2

@@ -103,7 +103,6 @@ Public Class PowerShellc
 
     Function RunPSCommand(sCommand As String) As String
 
-        Dim sReturnval As String
         Try
             MyPipeline = MyRunSpace.CreatePipeline()
             Dim cmd As New Runspaces.Command(sCommand)
@@ -120,9 +119,7 @@ Public Class PowerShellc
             Next
             results.Clear()
             MyPipeline.Dispose()
-            sReturnval = output.ToString.Trim()
-
-            Return sReturnval
+            Return output.ToString.Trim()
 
         Catch ex As Exception
             If MyPipeline IsNot Nothing Then MyPipeline.Dispose()

@@ -27,12 +27,10 @@ Module Registry
             Dim Pcode As String = ""
             Dim version As String = ""
             Dim publisher As String = ""
-            Dim uiPath As String = ""
             Dim i As Integer
             Dim key As Microsoft.Win32.RegistryKey
             Dim HKLM As Microsoft.Win32.RegistryKey = Microsoft.Win32.RegistryKey.OpenRemoteBaseKey(Microsoft.Win32.RegistryHive.LocalMachine, ComputerName)
             Dim keyinstaller As Microsoft.Win32.RegistryKey
-            Dim Wow6432Node As String = ""
             Dim installer As Microsoft.Win32.RegistryKey
             ' Per-machine Windows Installer products are stored under the LocalSystem SID, keyed
             ' by packed product code.

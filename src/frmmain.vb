@@ -7,7 +7,6 @@ Public Class frmmain
     Private Sub MDIChildNew_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NewComputerToolStripMenuItem.Click
         Dim FrmComputer As New FrmComputer
         Dim Frm As New frmSearch
-        Dim strComputer As String = ""
         Frm.ShowDialog(Me)
         If GlobalVar.StrComputer = "" Then
             Frm.Dispose()
@@ -96,7 +95,6 @@ Public Class frmmain
 
                 Dim separator = New String() {vbCrLf}
                 Dim str As String() = results.Split(separator, StringSplitOptions.RemoveEmptyEntries)
-                Dim strbuildname As String = ""
                 For k = 0 To str.Count - 2 Step 2
                     GlobalVar.BuildCollections.Add(str(k), str(k + 1))
                 Next
@@ -230,8 +228,7 @@ Public Class frmmain
         Dim INITIAL_VECTOR As String = "<INIT-VECTOR-16>" ' must be 16 bytes
         Dim KEY_SIZE As Integer = 256
         Try
-            Dim Reuslt = encyption.RijndaelSimple.Decrypt(strCode, PASS_PHRASE, SALT_VALUE, HASH_ALGORITHM, PASSWORD_ITERATIONS, INITIAL_VECTOR, KEY_SIZE)
-            Return Reuslt
+            Return encyption.RijndaelSimple.Decrypt(strCode, PASS_PHRASE, SALT_VALUE, HASH_ALGORITHM, PASSWORD_ITERATIONS, INITIAL_VECTOR, KEY_SIZE)
         Catch
             Return ""
         End Try
@@ -251,7 +248,7 @@ Public Class frmmain
             ' POWERSHELL POLICY
             '---------------------------------------------------------------------------
             If GlobalVar.bPSScripts = False Then
-                Dim x = MessageBoxEx.Show("Execution policy is set to resticted, some script will not be able to run.")
+                MessageBoxEx.Show("Execution policy is set to resticted, some script will not be able to run.")
             End If
 
             '---------------------------------------------------------------------------
