@@ -10,7 +10,7 @@ Public Class AddtoCollection
             Dim I As Integer = 0
             Dim m_PowerShellc As New PowerShellc
             ' The computer name is taken from the owner form's caption.
-            Dim ComputerName As String = Owner.Text()
+            Dim ComputerName As String = Owner.Text
 
             m_PowerShellc.InitPS()
             Array.Clear(NewColl, 0, 49)
@@ -61,10 +61,10 @@ Public Class AddtoCollection
                 ' entries keeps blank lines from shifting the pairs.
                 Dim arrResults() As String = Results.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If arrResults.Count > 1 Then
-                    For x As Integer = 0 To arrResults.Count - 2 Step +2
+                    For x As Integer = 0 To arrResults.Count - 2 Step 2
                         Dub = False
                         For xx As Integer = 0 To CType(Me.Owner, FrmComputer).lvSCCM.Items.Count - 1
-                            If CType(Me.Owner, FrmComputer).lvSCCM.Items.Item(xx).Tag = arrResults(x + 1).ToString Then
+                            If CType(Me.Owner, FrmComputer).lvSCCM.Items.Item(xx).Tag = arrResults(x + 1) Then
                                 Dub = True
                             End If
                         Next

@@ -19,11 +19,11 @@ Public Class LocationType
     End Function
 
     Public Overrides Function GetStandardValuesSupported(context As ITypeDescriptorContext) As Boolean
-        Return (True)
+        Return True
     End Function
 
     Public Overrides Function GetStandardValuesExclusive(context As ITypeDescriptorContext) As Boolean
-        Return (True)
+        Return True
     End Function
     Private Function mylist() As System.Collections.IList
         Dim myColl As New Collection
@@ -129,7 +129,7 @@ Public Class clsGetImage
                 .Filter = "Pictures (*.bmp; *.jpg; *.png;*) | *.bmp; *.jpg; *.png;"
                 ' Cancelling leaves FileName as it was, so the earlier path is returned.
                 .ShowDialog()
-                value = (.FileName)
+                value = .FileName
             End With
         End If
         Return CStr(value)
@@ -157,11 +157,11 @@ Public Class clsStyle
     End Function
 
     Public Overrides Function GetStandardValuesSupported(context As ITypeDescriptorContext) As Boolean
-        Return (True)
+        Return True
     End Function
 
     Public Overrides Function GetStandardValuesExclusive(context As ITypeDescriptorContext) As Boolean
-        Return (True)
+        Return True
     End Function
     Private Function mylist() As System.Collections.IList
         Dim myColl As New Collection

@@ -43,9 +43,9 @@ Public Class FrmReRunAdverrt
             PS.InitPS()
 
             LabelX1.Image = ImageList1.Images("APP")
-            LabelX1.Text() = "Application"
+            LabelX1.Text = "Application"
             LabelX2.Image = ImageList1.Images("PKG")
-            LabelX2.Text() = "Package"
+            LabelX2.Text = "Package"
             LabelX3.Text = ""
 
             Dim output As String = PS.RunScript(ScriptPathSystem & "SCCMGetPkgsApps.ps1", args, Owner.Text, 0)
@@ -56,7 +56,7 @@ Public Class FrmReRunAdverrt
             ' run past the end, and the catch reports it after earlier pairs are listed.
             For intI As Integer = 0 To (AOutput.Count - 1) Step 2
                 Dim item As New ListViewItem
-                item.Text = AOutput(intI).ToString
+                item.Text = AOutput(intI)
                 ' IDs starting with "Scope" show as applications, others as packages; the keys
                 ' match the ImageList names.
                 If AOutput(intI + 1).StartsWith("Scope") Then

@@ -6,8 +6,8 @@ Module GlobalVar
     Public strXMLFile As String = "RibbonButtons.xml"
     Public strXMLSettings As String = "Settings.xml"
     Public xmlString, xmlStringRibbon As String
-    Public strFileSCCM As String = Application.StartupPath.ToString & "\SCCMTriggers.xml"
-    Public strFileSCCMLogs As String = Application.StartupPath.ToString & "\SCCMLogs.xml"
+    Public strFileSCCM As String = Application.StartupPath & "\SCCMTriggers.xml"
+    Public strFileSCCMLogs As String = Application.StartupPath & "\SCCMLogs.xml"
     Public strCompDomain As String = "Not Set"
     Public StrComputer As String = ""
     Public BuildCollections As New Specialized.NameValueCollection
@@ -16,7 +16,7 @@ Module GlobalVar
     Public Imagepath As String = Application.StartupPath & "\Images\"
     Public ScriptPath As String = Application.StartupPath & "\Scripts\"
     Public ScriptPathSystem As String = Application.StartupPath & "\Scripts\System\"
-    Public PingTime As Integer = "15"
+    Public PingTime As Integer = 15
     Public AdUser As String
     Public ADPassword As String = ""
     Public SCCMUser As String

@@ -5,7 +5,7 @@ Module Registry
         key = My.Computer.Registry.CurrentUser.OpenSubKey("Software")
 
         For Each subKey In key.GetSubKeyNames()
-            MessageBox.Show(subKey.ToString())
+            MessageBox.Show(subKey)
         Next
 
     End Sub
@@ -51,16 +51,16 @@ Module Registry
                 If keyinstaller Is Nothing Then Continue For
                 For Each strItem As String In keyinstaller.GetSubKeyNames()
                     ' Subkeys named KB... are updates.
-                    If strItem.ToString.StartsWith("KB") Then Continue For
+                    If strItem.StartsWith("KB") Then Continue For
 
                     ' Closes the previous product's key, which a Continue For or the installer branch
                     ' leaves open.
                     If key IsNot Nothing Then key.Close()
                     If i = 1 Then
-                        key = HKLM.OpenSubKey("Software\Microsoft\Windows\currentVersion\Uninstall\" & strItem.ToString)
+                        key = HKLM.OpenSubKey("Software\Microsoft\Windows\currentVersion\Uninstall\" & strItem)
                     End If
                     If i = 2 Then
-                        key = HKLM.OpenSubKey("Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" & strItem.ToString)
+                        key = HKLM.OpenSubKey("Software\Wow6432Node\Microsoft\Windows\CurrentVersion\Uninstall\" & strItem)
                     End If
 
                     Name = key.GetValue("DisplayName", Nothing)
@@ -77,7 +77,7 @@ Module Registry
                         ' Converts the braced product code into the packed form that Installer
                         ' uses for key names. Groups at 1-8, 10-13 and 15-18 are reversed whole,
                         ' and the last 16 hex digits are reversed in pairs.
-                        Pcode = StrReverse(strItem.ToString.Substring(1, 8)) & StrReverse(strItem.ToString.Substring(10, 4)) & StrReverse(strItem.ToString.Substring(15, 4)) & StrReverse(strItem.ToString.Substring(20, 2)) & StrReverse(strItem.ToString.Substring(22, 2)) & StrReverse(strItem.ToString.Substring(25, 2)) & StrReverse(strItem.ToString.Substring(27, 2)) & StrReverse(strItem.ToString.Substring(29, 2)) & StrReverse(strItem.ToString.Substring(31, 2)) & StrReverse(strItem.ToString.Substring(33, 2)) & StrReverse(strItem.ToString.Substring(35, 2))
+                        Pcode = StrReverse(strItem.Substring(1, 8)) & StrReverse(strItem.Substring(10, 4)) & StrReverse(strItem.Substring(15, 4)) & StrReverse(strItem.Substring(20, 2)) & StrReverse(strItem.Substring(22, 2)) & StrReverse(strItem.Substring(25, 2)) & StrReverse(strItem.Substring(27, 2)) & StrReverse(strItem.Substring(29, 2)) & StrReverse(strItem.Substring(31, 2)) & StrReverse(strItem.Substring(33, 2)) & StrReverse(strItem.Substring(35, 2))
                         ' MSI entries with no InstallProperties key are skipped entirely.
                         keyprods = installer.OpenSubKey(Pcode & "\InstallProperties")
                         If IsNothing(keyprods) Then Continue For

@@ -81,7 +81,7 @@ Public Class frmSearch
                 ' property. Display the name of each selected object.
                 For Each objSelObject As Object In objDlg.SelectedObjects
                     ' With MultiSelect off this runs at most once.
-                    txtComputerName.Text = (objSelObject.Name)
+                    txtComputerName.Text = objSelObject.Name
                 Next
 
             End If

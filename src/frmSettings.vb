@@ -56,11 +56,11 @@ Public Class frmSettings
                     Try
                         If Trim(PGProperties.ADPassword).Length <> 0 Then
                             plainpassword = PGProperties.ADPassword
-                            Dim passPhrase As [String] = "<PASSPHRASE>"        ' can be any string
-                            Dim saltValue As [String] = "<SALT-VALUE>"        ' can be any string
-                            Dim hashAlgorithm As [String] = "SHA1"             ' can be "MD5"
+                            Dim passPhrase As String = "<PASSPHRASE>"        ' can be any string
+                            Dim saltValue As String = "<SALT-VALUE>"        ' can be any string
+                            Dim hashAlgorithm As String = "SHA1"             ' can be "MD5"
                             Dim passwordIterations As Integer = 2                  ' can be any number
-                            Dim initVector As [String] = "<INIT-VECTOR-16>" ' must be 16 bytes
+                            Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
                             encryptedpassword = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
@@ -86,11 +86,11 @@ Public Class frmSettings
                     Try
                         If Trim(PGProperties.SCCMPassword).Length <> 0 Then
                             plainpassword = PGProperties.SCCMPassword
-                            Dim passPhrase As [String] = "<PASSPHRASE>"        ' can be any string
-                            Dim saltValue As [String] = "<SALT-VALUE>"        ' can be any string
-                            Dim hashAlgorithm As [String] = "SHA1"             ' can be "MD5"
+                            Dim passPhrase As String = "<PASSPHRASE>"        ' can be any string
+                            Dim saltValue As String = "<SALT-VALUE>"        ' can be any string
+                            Dim hashAlgorithm As String = "SHA1"             ' can be "MD5"
                             Dim passwordIterations As Integer = 2                  ' can be any number
-                            Dim initVector As [String] = "<INIT-VECTOR-16>" ' must be 16 bytes
+                            Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
                             encryptedpassword2 = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
@@ -115,11 +115,11 @@ Public Class frmSettings
                     Try
                         If Trim(PGProperties.SQLPassword).Length <> 0 Then
                             plainpassword = PGProperties.SQLPassword
-                            Dim passPhrase As [String] = "<PASSPHRASE>"        ' can be any string
-                            Dim saltValue As [String] = "<SALT-VALUE>"        ' can be any string
-                            Dim hashAlgorithm As [String] = "SHA1"             ' can be "MD5"
+                            Dim passPhrase As String = "<PASSPHRASE>"        ' can be any string
+                            Dim saltValue As String = "<SALT-VALUE>"        ' can be any string
+                            Dim hashAlgorithm As String = "SHA1"             ' can be "MD5"
                             Dim passwordIterations As Integer = 2                  ' can be any number
-                            Dim initVector As [String] = "<INIT-VECTOR-16>" ' must be 16 bytes
+                            Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
                             encryptedpassword3 = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
