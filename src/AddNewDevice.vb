@@ -80,7 +80,7 @@ Public Class AddNewDevice
     Dim ReadXmlVal_ToolTip As String
     Dim ReadXmlVal_Visable As String
     Dim ReadXmlVal_ListItems As String
-    Dim listofpcsContent(-1) As String
+    Dim listItemsContent(-1) As String
     Dim ReadXml_Script As String
     Dim ToolTipInfo As New SuperTooltipInfo
     Dim ToolTipInfo2 As New SuperTooltipInfo
@@ -116,7 +116,7 @@ Public Class AddNewDevice
         If ReadXmlVal_ListItems <> "" Then
           ' ListItems is split on ";" and a leading "*" marks the default. "Win10;*Win11" adds
           ' Win10 and Win11 and selects Win11. If several items are starred, the last one wins.
-          listofpcsContent = Split(ReadXmlVal_ListItems, ";")
+          listItemsContent = Split(ReadXmlVal_ListItems, ";")
         End If
 
 
@@ -131,11 +131,11 @@ Public Class AddNewDevice
             ToolTipInfo.BodyText = ReadXmlVal_ToolTip
             SuperTooltip1.SetSuperTooltip(cBuildCollections, ToolTipInfo)
 
-            If listofpcsContent.Count > 0 Then
-              For y As Integer = 0 To listofpcsContent.Count - 1
-                cBuildCollections.Items.Add(listofpcsContent(y).TrimStart("*"))
-                If listofpcsContent(y).StartsWith("*") = True Then
-                  cBuildCollections.Text = listofpcsContent(y).TrimStart("*")
+            If listItemsContent.Count > 0 Then
+              For y As Integer = 0 To listItemsContent.Count - 1
+                cBuildCollections.Items.Add(listItemsContent(y).TrimStart("*"))
+                If listItemsContent(y).StartsWith("*") = True Then
+                  cBuildCollections.Text = listItemsContent(y).TrimStart("*")
                 End If
               Next
             End If
@@ -143,10 +143,10 @@ Public Class AddNewDevice
             ' Script output is added after any ListItems entries and is never checked for "*", so
             ' it cannot set the default. The script gets args and an empty computer name.
             If ReadXml_Script.Length > 0 Then
-              Dim PS2 As New PowerShellc
-              PS2.InitPS()
+              Dim PS As New PowerShellc
+              PS.InitPS()
               Dim str As String
-              str = PS2.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
+              str = PS.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
               str = FrmComputer.FrtOutputText(str)
               Dim sptStr() As String
               ' Splitting on both CR and LF with RemoveEmptyEntries keeps CRLF line ends from
@@ -155,7 +155,7 @@ Public Class AddNewDevice
               For Each strword In sptStr
                 cBuildCollections.Items.Add(strword)
               Next
-              PS2.ClosePS()
+              PS.ClosePS()
             End If
 
           Case 2
@@ -165,27 +165,27 @@ Public Class AddNewDevice
             ToolTipInfo2.BodyText = ReadXmlVal_ToolTip
             SuperTooltip1.SetSuperTooltip(ComboBoxEx1, ToolTipInfo2)
 
-            If listofpcsContent.Count > 0 Then
-              For y As Integer = 0 To listofpcsContent.Count - 1
-                ComboBoxEx1.Items.Add(listofpcsContent(y).TrimStart("*"))
-                If listofpcsContent(y).StartsWith("*") = True Then
-                  ComboBoxEx1.Text = listofpcsContent(y).TrimStart("*")
+            If listItemsContent.Count > 0 Then
+              For y As Integer = 0 To listItemsContent.Count - 1
+                ComboBoxEx1.Items.Add(listItemsContent(y).TrimStart("*"))
+                If listItemsContent(y).StartsWith("*") = True Then
+                  ComboBoxEx1.Text = listItemsContent(y).TrimStart("*")
                 End If
               Next
             End If
 
             If ReadXml_Script.Length > 0 Then
-              Dim PS2 As New PowerShellc
-              PS2.InitPS()
+              Dim PS As New PowerShellc
+              PS.InitPS()
               Dim str As String
-              str = PS2.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
+              str = PS.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
               str = FrmComputer.FrtOutputText(str)
               Dim sptStr() As String
               sptStr = str.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
               For Each strword In sptStr
                 ComboBoxEx1.Items.Add(strword)
               Next
-              PS2.ClosePS()
+              PS.ClosePS()
             End If
 
           Case 3
@@ -195,27 +195,27 @@ Public Class AddNewDevice
             ToolTipInfo3.BodyText = ReadXmlVal_ToolTip
             SuperTooltip1.SetSuperTooltip(ComboBoxEx2, ToolTipInfo3)
 
-            If listofpcsContent.Count > 0 Then
-              For y As Integer = 0 To listofpcsContent.Count - 1
-                ComboBoxEx2.Items.Add(listofpcsContent(y).TrimStart("*"))
-                If listofpcsContent(y).StartsWith("*") = True Then
-                  ComboBoxEx2.Text = listofpcsContent(y).TrimStart("*")
+            If listItemsContent.Count > 0 Then
+              For y As Integer = 0 To listItemsContent.Count - 1
+                ComboBoxEx2.Items.Add(listItemsContent(y).TrimStart("*"))
+                If listItemsContent(y).StartsWith("*") = True Then
+                  ComboBoxEx2.Text = listItemsContent(y).TrimStart("*")
                 End If
               Next
             End If
 
             If ReadXml_Script.Length > 0 Then
-              Dim PS2 As New PowerShellc
-              PS2.InitPS()
+              Dim PS As New PowerShellc
+              PS.InitPS()
               Dim str As String
-              str = PS2.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
+              str = PS.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
               str = FrmComputer.FrtOutputText(str)
               Dim sptStr() As String
               sptStr = str.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
               For Each strword In sptStr
                 ComboBoxEx2.Items.Add(strword)
               Next
-              PS2.ClosePS()
+              PS.ClosePS()
             End If
 
           Case 4
@@ -225,27 +225,27 @@ Public Class AddNewDevice
             ToolTipInfo4.BodyText = ReadXmlVal_ToolTip
             SuperTooltip1.SetSuperTooltip(ComboBoxEx3, ToolTipInfo4)
 
-            If listofpcsContent.Count > 0 Then
-              For y As Integer = 0 To listofpcsContent.Count - 1
-                ComboBoxEx3.Items.Add(listofpcsContent(y).TrimStart("*"))
-                If listofpcsContent(y).StartsWith("*") = True Then
-                  ComboBoxEx3.Text = listofpcsContent(y).TrimStart("*")
+            If listItemsContent.Count > 0 Then
+              For y As Integer = 0 To listItemsContent.Count - 1
+                ComboBoxEx3.Items.Add(listItemsContent(y).TrimStart("*"))
+                If listItemsContent(y).StartsWith("*") = True Then
+                  ComboBoxEx3.Text = listItemsContent(y).TrimStart("*")
                 End If
               Next
             End If
 
             If ReadXml_Script.Length > 0 Then
-              Dim PS2 As New PowerShellc
-              PS2.InitPS()
+              Dim PS As New PowerShellc
+              PS.InitPS()
               Dim str As String
-              str = PS2.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
+              str = PS.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
               str = FrmComputer.FrtOutputText(str)
               Dim sptStr() As String
               sptStr = str.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
               For Each strword In sptStr
                 ComboBoxEx3.Items.Add(strword)
               Next
-              PS2.ClosePS()
+              PS.ClosePS()
             End If
 
           Case 5
@@ -255,34 +255,34 @@ Public Class AddNewDevice
             ToolTipInfo5.BodyText = ReadXmlVal_ToolTip
             SuperTooltip1.SetSuperTooltip(ComboBoxEx4, ToolTipInfo5)
 
-            If listofpcsContent.Count > 0 Then
-              For y As Integer = 0 To listofpcsContent.Count - 1
-                ComboBoxEx4.Items.Add(listofpcsContent(y).TrimStart("*"))
-                If listofpcsContent(y).StartsWith("*") = True Then
-                  ComboBoxEx4.Text = listofpcsContent(y).TrimStart("*")
+            If listItemsContent.Count > 0 Then
+              For y As Integer = 0 To listItemsContent.Count - 1
+                ComboBoxEx4.Items.Add(listItemsContent(y).TrimStart("*"))
+                If listItemsContent(y).StartsWith("*") = True Then
+                  ComboBoxEx4.Text = listItemsContent(y).TrimStart("*")
                 End If
               Next
             End If
 
             If ReadXml_Script.Length > 0 Then
-              Dim PS2 As New PowerShellc
-              PS2.InitPS()
+              Dim PS As New PowerShellc
+              PS.InitPS()
               Dim str As String
-              str = PS2.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
+              str = PS.RunScript(ScriptPathSystem & ReadXml_Script, args, "", 0)
               str = FrmComputer.FrtOutputText(str)
               Dim sptStr() As String
               sptStr = str.Split(vbCrLf.ToCharArray(), StringSplitOptions.RemoveEmptyEntries)
               For Each strword In sptStr
                 ComboBoxEx4.Items.Add(strword)
               Next
-              PS2.ClosePS()
+              PS.ClosePS()
             End If
 
         End Select
         ' The list is only reassigned when ListItems is non-empty, so this reset stops one box's
         ' items from being added to the next box. For example, box 1 "Win10;Win11" followed by an
         ' empty box 2 would otherwise fill box 2 with both entries.
-        listofpcsContent = New String(-1) {}
+        listItemsContent = New String(-1) {}
       Next
 
       ReadXmlVal_Visable = XML.Read_XML_Value(Application.StartupPath & "\AddDevice.xml", "Settings/SelectOU", "Visible", "True")
@@ -331,7 +331,7 @@ Public Class AddNewDevice
   End Sub
 
   'Copy PC Button pressed
-  Private Sub TextBoxX1_ButtonCustomClick(sender As Object, e As EventArgs) Handles strCopyPC.ButtonCustomClick
+  Private Sub strCopyPC_ButtonCustomClick(sender As Object, e As EventArgs) Handles strCopyPC.ButtonCustomClick
     Try
       Dim sObj = New Tulpep.ActiveDirectoryObjectPicker.DirectoryObjectPickerDialog
 
@@ -358,7 +358,7 @@ Public Class AddNewDevice
   End Sub
 
   'Clear the PC selection
-  Private Sub TextBoxX1_ButtonCustom2Click(sender As Object, e As EventArgs) Handles strCopyPC.ButtonCustom2Click
+  Private Sub strCopyPC_ButtonCustom2Click(sender As Object, e As EventArgs) Handles strCopyPC.ButtonCustom2Click
     ' Clears both the name and the path so no stale Tag remains.
     strCopyPC.Text = Nothing
     strCopyPC.Tag = Nothing

@@ -8,16 +8,16 @@ Public Class AddtoCollection
         Try
             Cursor = Cursors.WaitCursor
             Dim I As Integer = 0
-            Dim m_PowerShellc As New PowerShellc
+            Dim PS As New PowerShellc
             ' The computer name is taken from the owner form's caption.
             Dim ComputerName As String = Owner.Text
 
-            m_PowerShellc.InitPS()
+            PS.InitPS()
             Array.Clear(NewColl, 0, 49)
             For I = 0 To ListViewEx1.Items.Count - 1
                 If ListViewEx1.Items.Item(I).Checked = True Then
                     args.Add("Collection", ListViewEx1.Items.Item(I).Text)
-                    Dim Results As String = m_PowerShellc.RunScript(ScriptPathSystem & "SCCMAddCollection.ps1", args, ComputerName, 0)
+                    Dim Results As String = PS.RunScript(ScriptPathSystem & "SCCMAddCollection.ps1", args, ComputerName, 0)
                     CType(Me.Owner, FrmComputer).txtOutput.AppendText(CType(Me.Owner, FrmComputer).FrtOutputText(Results))
                     ' Success is recognised only by the "#Success#" marker. The row copied into
                     ' lvSCCM keeps the ID in Tag, which the load step compares to hide collections
@@ -34,7 +34,7 @@ Public Class AddtoCollection
                     args.Remove("Collection")
                 End If
             Next
-            m_PowerShellc.ClosePS()
+            PS.ClosePS()
             Cursor = Cursors.Default
             Me.DialogResult = DialogResult.OK
         Catch ex As Exception
@@ -48,27 +48,27 @@ Public Class AddtoCollection
     Private Sub AddtoCollection_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
             Cursor = Cursors.WaitCursor
-            Dim m_PowerShellc As New PowerShellc
-            m_PowerShellc.InitPS()
-            Dim Dub As Boolean = False
+            Dim PS As New PowerShellc
+            PS.InitPS()
+            Dim Duplicate As Boolean = False
             LabelX1.Text = ""
             Dim iCount As Integer = 0
             ' The script runs only when both SiteServer and Site are set. Otherwise the list stays
             ' empty and the label shows 0.
             If args.Get("SiteServer") <> "" And args.Get("Site") <> "" Then
-                Dim Results As String = m_PowerShellc.RunScript(ScriptPathSystem & "SCCMGetProdCollections.ps1", args, Text, 0)
+                Dim Results As String = PS.RunScript(ScriptPathSystem & "SCCMGetProdCollections.ps1", args, Text, 0)
                 ' Output is read as alternating lines, a name and then its ID. Removing empty
                 ' entries keeps blank lines from shifting the pairs.
                 Dim arrResults() As String = Results.Split(ControlChars.CrLf.ToCharArray, StringSplitOptions.RemoveEmptyEntries)
                 If arrResults.Count > 1 Then
                     For x As Integer = 0 To arrResults.Count - 2 Step 2
-                        Dub = False
+                        Duplicate = False
                         For xx As Integer = 0 To CType(Me.Owner, FrmComputer).lvSCCM.Items.Count - 1
                             If CType(Me.Owner, FrmComputer).lvSCCM.Items.Item(xx).Tag = arrResults(x + 1) Then
-                                Dub = True
+                                Duplicate = True
                             End If
                         Next
-                        If Dub = False Then
+                        If Duplicate = False Then
                             Dim node As New ListViewItem
                             node.Text = arrResults(x)
                             node.SubItems.Add(arrResults(x + 1))
@@ -80,7 +80,7 @@ Public Class AddtoCollection
                     Next
                 End If
             End If
-            m_PowerShellc.ClosePS()
+            PS.ClosePS()
             LabelX1.Text = CStr(iCount) & " Advertisments"
             Cursor = Cursors.Default
         Catch ex As Exception

@@ -6,7 +6,7 @@ Imports DevComponents.DotNetBar
 Public Class PowerShellc
     Dim MyRunSpace As Runspace
     Dim MyPipeline As Pipeline
-    Dim txtresult As Collections.ObjectModel.Collection(Of PSObject)
+    Dim EvalResults As Collections.ObjectModel.Collection(Of PSObject)
 
     Public Sub InitPS()
         'Create and open the run space
@@ -72,15 +72,15 @@ Public Class PowerShellc
             MyPipeline.Commands.AddScript(scriptText)
 
             ' execute the script
-            txtresult = MyPipeline.Invoke()
+            EvalResults = MyPipeline.Invoke()
             MyPipeline.Dispose()
-            If txtresult.Count <> 0 Then
+            If EvalResults.Count <> 0 Then
                 Eval = True
             Else
                 Eval = False
             End If
 
-            txtresult.Clear()
+            EvalResults.Clear()
 
         Catch
             If MyPipeline IsNot Nothing Then MyPipeline.Dispose()

@@ -18,10 +18,10 @@ Module XMLStripper
     ' supplied XML string
     '****************************************************************************
     Public Function StripMarkup(ByVal p_MarkupText As String) As String
-        Dim l_CharAsc As Integer
+        Dim l_CharPos As Integer
         Dim l_CurChar As String = ""
-        Dim l_NoMarkup As String = ""
-        Dim l_CurTag As String = ""
+        Dim l_CurMarkup As String = ""
+        Dim l_CurText As String = ""
         Dim l_InTag As Boolean
 
         Dim l_CurAttrib As String = ""
@@ -44,32 +44,32 @@ Module XMLStripper
         Loop Until p_MarkupText.Length = l_TextLength
 
         'Loop through the characters in the MarkupText looking for tags
-        For l_CharAsc = 1 To p_MarkupText.Length
-            ' Text outside tags builds up in l_CurTag and is added to the result only when the
+        For l_CharPos = 1 To p_MarkupText.Length
+            ' Text outside tags builds up in l_CurText and is added to the result only when the
             ' next ">" is reached.
-            l_CurChar = Mid(p_MarkupText, l_CharAsc, 1)
+            l_CurChar = Mid(p_MarkupText, l_CharPos, 1)
             Select Case l_CurChar
                 Case "<"
-                    l_NoMarkup &= l_CurChar
+                    l_CurMarkup &= l_CurChar
                     l_InTag = True
                 Case ">"
-                    l_NoMarkup &= l_CurChar
+                    l_CurMarkup &= l_CurChar
                     l_InTag = False
-                    l_CurTag = Trim(l_CurTag)
+                    l_CurText = Trim(l_CurText)
                     ' Any non-zero length counts as True, so a run of only whitespace is dropped
                     ' after the Trim.
-                    If l_CurTag.Length Then
-                        l_ReturnString &= l_CurTag & " "
-                        l_CurTag = ""
+                    If l_CurText.Length Then
+                        l_ReturnString &= l_CurText & " "
+                        l_CurText = ""
                     End If
                 Case "/"
                     'Ignore closing tags and tags closeed with />
-                    If Not l_InTag Then l_CurTag &= l_CurChar
+                    If Not l_InTag Then l_CurText &= l_CurChar
                 Case "="
                     If l_InTag Then
                         'Eat any spaces before the = sign i.e if tag is <TAG PARA = VAL>
                         'makes sure that the para is PARA not " PARA"
-                        l_AttribEnd = l_CharAsc
+                        l_AttribEnd = l_CharPos
                         ' Steps back past the single space sitting directly before "=", so for <T
                         ' name = "v"> the attribute name is taken as "name".
                         Do
@@ -79,47 +79,47 @@ Module XMLStripper
 
                         ' If no space precedes the name, l_CurAttrib keeps its previous value.
                         If l_AttribStart > 0 Then
-                            l_CurAttrib = RTrim(VB.Mid(p_MarkupText, l_AttribStart + 1, l_CharAsc - l_AttribStart - 1))
+                            l_CurAttrib = RTrim(VB.Mid(p_MarkupText, l_AttribStart + 1, l_CharPos - l_AttribStart - 1))
                         End If
                     Else
-                        l_CurTag &= l_CurChar
+                        l_CurText &= l_CurChar
                     End If
                 Case "'", """"
                     If l_InTag Then
                         'Found a starting quote
-                        l_AttribEnd = InStr(l_CharAsc + 1, p_MarkupText, l_CurChar)
+                        l_AttribEnd = InStr(l_CharPos + 1, p_MarkupText, l_CurChar)
                         Select Case LCase(l_CurAttrib)
                             ' Only content and text attribute values become output. Other quoted
                             ' values are skipped along with their quotes.
                             Case "content", "text"
                                 If l_AttribEnd > 0 Then
-                                    l_CurTag &= VB.Mid(p_MarkupText, l_CharAsc + 1, l_AttribEnd - l_CharAsc - 1)
+                                    l_CurText &= VB.Mid(p_MarkupText, l_CharPos + 1, l_AttribEnd - l_CharPos - 1)
                                     l_CurAttrib = ""
                                 End If
                         End Select
                         ' Moving the counter to the closing quote skips the quoted value, so "<",
                         ' ">", "=" or "/" inside it are not parsed as markup. A quote with no
                         ' closing quote is passed over alone.
-                        If l_AttribEnd > 0 Then l_CharAsc = l_AttribEnd
+                        If l_AttribEnd > 0 Then l_CharPos = l_AttribEnd
                     Else
-                        l_CurTag &= l_CurChar
+                        l_CurText &= l_CurChar
                     End If
                 Case Else
                     'If we are in tag then add character to tag name or append to object as appropriate
                     If l_InTag Then
-                        l_NoMarkup &= l_CurChar
+                        l_CurMarkup &= l_CurChar
                     Else
                         'If appending a tag then check for LineBreak/ replacement
-                        If l_NoMarkup.Length Then
+                        If l_CurMarkup.Length Then
                             'Look for a line break tag
-                            l_NoMarkup = LCase(Replace(l_NoMarkup, " ", ""))
-                            If l_NoMarkup = "<linebreak/>" Then
-                                l_CurTag &= vbCrLf
+                            l_CurMarkup = LCase(Replace(l_CurMarkup, " ", ""))
+                            If l_CurMarkup = "<linebreak/>" Then
+                                l_CurText &= vbCrLf
                             End If
-                            'Zero the NoMarkup string
-                            l_NoMarkup = ""
+                            'Zero the markup string
+                            l_CurMarkup = ""
                         End If
-                        l_CurTag &= l_CurChar
+                        l_CurText &= l_CurChar
                     End If
             End Select
         Next

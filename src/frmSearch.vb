@@ -5,17 +5,17 @@ Public Class frmSearch
 
     Private Sub frmSearch_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
-            Dim strArray As String
-            Dim Arr() As String
-            Dim D As String
+            Dim strDomains As String
+            Dim arrDomains() As String
+            Dim strDomain As String
             ' Domains are stored comma separated; "CORP,LAB" gives two entries, and the logon
             ' domain is used when the setting is absent.
-            strArray = Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/UserAccounts",
+            strDomains = Read_XML_Value(Application.StartupPath & "\" & GlobalVar.strXMLSettings, "Settings/UserAccounts",
                                        "Domains", Environment.UserDomainName)
-            Arr = strArray.Split(",")
+            arrDomains = strDomains.Split(",")
             cbDomains.Items.Clear()
-            For Each D In Arr
-                cbDomains.Items.Add(D)
+            For Each strDomain In arrDomains
+                cbDomains.Items.Add(strDomain)
             Next
             ' Split always yields at least one element, so item 0 exists even for an empty
             ' setting.
@@ -32,11 +32,11 @@ Public Class frmSearch
             Using ctx As New PrincipalContext(ContextType.Domain, cbDomains.Text)
                 ' Computer accounts in Active Directory carry a trailing "$" in their account
                 ' name, so "PC01" is looked up as "PC01$".
-                Using user As Principal = Principal.FindByIdentity(ctx, txtComputerName.Text & "$")
-                    If user IsNot Nothing Then
+                Using computer As Principal = Principal.FindByIdentity(ctx, txtComputerName.Text & "$")
+                    If computer IsNot Nothing Then
                         ' The directory's own account name replaces the typed text.
-                        GlobalVar.StrComputer = user.Name
-                        user.Dispose()
+                        GlobalVar.StrComputer = computer.Name
+                        computer.Dispose()
                         ctx.Dispose()
                     Else
                         ' A name the directory does not know is passed through unchanged.

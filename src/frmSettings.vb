@@ -42,9 +42,9 @@ Public Class frmSettings
 
     Private Sub AdvPropertyGrid1_PropertyValueChanged(sender As Object, e As System.ComponentModel.PropertyChangedEventArgs) Handles AdvPropertyGrid1.PropertyValueChanged
         Dim plainpassword As String = ""
-        Dim encryptedpassword As String = ""
-        Dim encryptedpassword2 As String = ""
-        Dim encryptedpassword3 As String = ""
+        Dim encryptedADPassword As String = ""
+        Dim encryptedSCCMPassword As String = ""
+        Dim encryptedSQLPassword As String = ""
         Try
             Select Case e.PropertyName.ToUpper
                 Case "ADUSER"
@@ -62,9 +62,9 @@ Public Class frmSettings
                             Dim passwordIterations As Integer = 2                  ' can be any number
                             Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
-                            encryptedpassword = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                            encryptedADPassword = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
-                            encryptedpassword = ""
+                            encryptedADPassword = ""
                         End If
                     Catch ex As Exception
 
@@ -73,8 +73,8 @@ Public Class frmSettings
 
                     'Save Password and recreate args
                     args.Remove("ADPassword")
-                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "ADPassword", encryptedpassword)
-                    args.Add("ADPassword", frmmain.ReadEncypt(encryptedpassword))
+                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "ADPassword", encryptedADPassword)
+                    args.Add("ADPassword", frmmain.ReadEncypt(encryptedADPassword))
 
                 Case "SCCMUSER"
 
@@ -92,9 +92,9 @@ Public Class frmSettings
                             Dim passwordIterations As Integer = 2                  ' can be any number
                             Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
-                            encryptedpassword2 = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                            encryptedSCCMPassword = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
-                            encryptedpassword2 = ""
+                            encryptedSCCMPassword = ""
                         End If
                     Catch ex As Exception
 
@@ -103,8 +103,8 @@ Public Class frmSettings
 
                     'Save SCCM Admin Password and create args
                     args.Remove("SCCMPassword")
-                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "SCCMPassword", encryptedpassword2)
-                    args.Add("SCCMPassword", frmmain.ReadEncypt(encryptedpassword2))
+                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "SCCMPassword", encryptedSCCMPassword)
+                    args.Add("SCCMPassword", frmmain.ReadEncypt(encryptedSCCMPassword))
 
                 Case "SQLUSER"
                     args.Remove("SQLUser")
@@ -121,9 +121,9 @@ Public Class frmSettings
                             Dim passwordIterations As Integer = 2                  ' can be any number
                             Dim initVector As String = "<INIT-VECTOR-16>" ' must be 16 bytes
                             Dim keySize As Integer = 256                ' can be 192 or 128
-                            encryptedpassword3 = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
+                            encryptedSQLPassword = encyption.RijndaelSimple.Encrypt(plainpassword, passPhrase, saltValue, hashAlgorithm, passwordIterations, initVector, keySize)
                         Else
-                            encryptedpassword3 = ""
+                            encryptedSQLPassword = ""
                         End If
                     Catch ex As Exception
 
@@ -132,7 +132,7 @@ Public Class frmSettings
 
                     'Save Password and recreate args
                     args.Remove("SQLPassword")
-                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "SQLPassword", encryptedpassword3)
+                    XML.Write_XML_Value(Application.StartupPath & "\" & strXMLSettings, "Settings/UserAccounts", "SQLPassword", encryptedSQLPassword)
                     args.Add("SQLPassword", PGProperties.SQLPassword)
                 Case "SITESERVER"
 

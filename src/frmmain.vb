@@ -167,8 +167,8 @@ Public Class frmmain
 
         End Try
         MainStripStatus.Text = "© 2019 Example Software Co."
-        Dim args = Environment.GetCommandLineArgs
-        If args.Count <> 1 Then
+        Dim commandLineArgs = Environment.GetCommandLineArgs
+        If commandLineArgs.Count <> 1 Then
             'Enabled logging for debugging or troubleshooting
             If Environment.GetCommandLineArgs(1).ToUpper = "/DEBUG" Then
                 'logging
